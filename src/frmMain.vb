@@ -3,9 +3,9 @@
 ''' can only close after a result has been settled and written to mdlProperty.
 ''' </summary>
 Public Class frmMain
-    Public PICTURE_PATH As String = Application.StartupPath & "\牌\"
+    Public PICTURE_PATH As String = IO.Path.Combine(Application.StartupPath, "牌") & IO.Path.DirectorySeparatorChar
     Public URA_NAME As String = PICTURE_PATH & "uraf.gif"
-    Private OTHER_PATH As String = Application.StartupPath & "\他\"
+    Private OTHER_PATH As String = IO.Path.Combine(Application.StartupPath, "他") & IO.Path.DirectorySeparatorChar
     Private Const YOHAKU As Integer = 5
     Private Const DUMP_ONELINE As Integer = 15
     Private Const DUMP_ROW As Integer = 9

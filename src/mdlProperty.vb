@@ -27,5 +27,5 @@ Module mdlProperty
     ''' <summary>
     ''' Data files live in a DATA folder beside the executable.
     ''' </summary>
-    Public DATA_PATH As String = Application.StartupPath + "\DATA\"
+    Public DATA_PATH As String = IO.Path.Combine(Application.StartupPath, "DATA") + IO.Path.DirectorySeparatorChar
 End Module
