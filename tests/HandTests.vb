@@ -62,14 +62,15 @@ Public Class HandTests
                         doraShown = CType(m.pnlStatus.Controls("picDora1"), PictureBox).Image IsNot Nothing
                         afterKan = Count(m)
                         flips = Have_Count
-                        UI.Click(UI.Mat(m, 40))
-                        afterPair = Count(m) - GetCount
+                        UI.Click(UI.Mat(m, 60))
+                        afterPair = CType(UI.Field(m, "Self_Pai"), Integer()).Count(Function(p) p = 15)
                         flips -= Have_Count
                         UI.Click(m.btnTumo)
                     End Sub)
         Assert.True(backShown And kanShown And doraShown)
         Assert.Equal(13, afterKan)
-        Assert.Equal(13, afterPair)
+        Assert.InRange(afterPair, 1, 2)
+        Assert.Equal(GetCount, afterPair)
         Assert.Equal(0, flips)
     End Sub
 

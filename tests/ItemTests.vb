@@ -93,7 +93,8 @@ Public Class ItemTests
     Sub SuperEyePeeksAtOneTileForFree()
         UI.NewGame()
         Item_Have(0) = ItemName.スーパーアイ
-        Dim during, after, open As Boolean
+        Dim during, after As Boolean
+        Dim open As New List(Of Boolean)
         UI.PlayHand(Sub(m)
                         Dim peek As New Timer With {.Interval = 700}
                         AddHandler peek.Tick, Sub()
@@ -104,12 +105,14 @@ Public Class ItemTests
                         peek.Start()
                         UI.Click(UI.Mat(m, 0))
                         after = UI.Face(UI.Mat(m, 0)) = UI.BACK
-                        open = UI.Field(m, "Two")
+                        open.Add(UI.Field(m, "Two"))
+                        UI.Click(UI.Mat(m, 4))
+                        open.Add(UI.Field(m, "Two"))
                         UI.Click(m.btnTumo)
                     End Sub)
         Assert.True(during)
         Assert.True(after)
-        Assert.False(open)
+        Assert.Equal({False, True}, open)
         Assert.Equal(150, Have_Count)
     End Sub
 

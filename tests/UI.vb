@@ -96,7 +96,7 @@ Friend Module UI
         IO.File.WriteAllText(DATA_PATH & "record.txt", "")
         IO.File.WriteAllText(DATA_PATH & "custom.txt", "False" & vbCrLf & "150" & vbCrLf & Replace(Space(5), " ", "0" & vbCrLf))
         KyokuCount = 0 : BaCount = 0 : Score = 0 : Ke = 1
-        Have_Count = flips
+        Have_Count = flips : GetCount = 0
         Ba_Pai_Sort = True
         For i As Integer = 0 To 9
             Item_Have(i) = -1
