@@ -1,6 +1,3 @@
-Imports System.IO
-Imports System.Text
-
 Public Class frmCustom
 
     ' custom.txt は frmTitle.btnStart_Click が読む順に並ぶ：ソートの有無、めくれる回数、アイテム0～4の個数。

@@ -1,7 +1,3 @@
-Imports System.Reflection
-Imports System.Runtime.ExceptionServices
-Imports System.Threading
-
 <Assembly: CollectionBehavior(DisableTestParallelization:=True)>
 
 ''' <summary>
@@ -21,7 +17,7 @@ Friend Module UI
 
     Sub Run(ByVal body As Action, Optional ByVal answer As Action(Of Form) = Nothing)
         Dim failure As Exception = Nothing
-        Dim t As New Thread(
+        Dim t As New Threading.Thread(
             Sub()
                 Dim seen As New HashSet(Of Form)
                 Dim poll As New System.Windows.Forms.Timer With {.Interval = 50}
@@ -49,7 +45,7 @@ Friend Module UI
                 poll.Stop()
             End Sub)
         t.IsBackground = True
-        t.SetApartmentState(ApartmentState.STA)
+        t.SetApartmentState(Threading.ApartmentState.STA)
         t.Start()
         Dim waited As Integer = 0
         Do Until t.Join(100)
