@@ -1311,24 +1311,29 @@ End_Check:
                 'まとまりの数だけ調べる
                 Select Case Kumi(c, 0)
                     Case PaiKind.東
-                        ' East scores only in the east round: double when Ke mod 4 is 0, otherwise
-                        ' 1 han. South works the same way in the south round.
+                        ' East scores in the east round and for the east seat (Ke mod 4 = 0):
+                        ' double when both hold, otherwise 1 han. South works the same way in the
+                        ' south round and for the south seat (3), as frmMain_Load labels the seats.
                         If KyokuCount \ 4 = 0 Then
                             If Ke Mod 4 = 0 Then
                                 Yaku("2ダブ東") = True
                             Else
                                 Yaku("1東") = True
                             End If
+                        ElseIf Ke Mod 4 = 0 Then
+                            Yaku("1東") = True
                         End If
 
                         Dojyu += 1
                     Case PaiKind.南
                         If KyokuCount \ 4 = 1 Then
-                            If Ke Mod 4 = 1 Then
+                            If Ke Mod 4 = 3 Then
                                 Yaku("2ダブ南") = True
                             Else
                                 Yaku("1南") = True
                             End If
+                        ElseIf Ke Mod 4 = 3 Then
+                            Yaku("1南") = True
                         End If
                         Dojyu += 1
                     Case PaiKind.西
@@ -1337,7 +1342,7 @@ End_Check:
                         End If
                         Dojyu += 1
                     Case PaiKind.北
-                        If Ke Mod 4 = 3 Then
+                        If Ke Mod 4 = 1 Then
                             Yaku("1北") = True
                         End If
                         Dojyu += 1

@@ -5,7 +5,7 @@ Module mdlProperty
     Public Score As Integer 'スコアを記録する
     Public Ba_Pai_Sort As Boolean '場牌をソートするか否か
 
-    Public Ke As Integer '場決定用の変数・0～3の東南西北
+    Public Ke As Integer '場決定用の変数・0～3の東北西南
 
     Public Have_Count As Integer '所有数の判定をするためのカウンター
     Public GetCount As Integer '1玉獲り用カウンター

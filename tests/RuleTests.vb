@@ -25,14 +25,19 @@ Public Class RuleTests
         Assert.Equal(CInt(shown.Split("　"c).Last().Replace("点", "")), Score)
     End Sub
 
+    ''' <summary>Seats as frmMain_Load labels them (0 東家, 1 北家, 2 西家, 3 南家); rounds 0-3 are east, 4-7 south.</summary>
     <Theory>
-    <InlineData(1, 0, -1, "門前清自摸和/東/40符 2翻　　　2700点")>
-    <InlineData(1, 0, 8, "門前清自摸和/ドラ/東/満貫　　　8000点")>
-    <InlineData(0, 0, -1, "門前清自摸和/ダブ東/40符 3翻　　　7800点")>
-    Sub TsumoScoresFuHanAndPoints(ByVal seat As Integer, ByVal honba As Integer, ByVal dora As Integer, ByVal shown As String)
+    <InlineData(0, 1, 0, -1, 27, "門前清自摸和/東/40符 2翻　　　2700点")>
+    <InlineData(0, 1, 0, 8, 27, "門前清自摸和/ドラ/東/満貫　　　8000点")>
+    <InlineData(0, 0, 0, -1, 27, "門前清自摸和/ダブ東/40符 3翻　　　7800点")>
+    <InlineData(4, 0, 0, -1, 27, "門前清自摸和/東/40符 2翻　　　3900点")>
+    <InlineData(0, 3, 0, -1, 28, "門前清自摸和/南/40符 2翻　　　2700点")>
+    <InlineData(4, 3, 0, -1, 28, "門前清自摸和/ダブ南/40符 3翻　　　5200点")>
+    <InlineData(0, 1, 0, -1, 30, "門前清自摸和/北/40符 2翻　　　2700点")>
+    Sub TsumoScoresFuHanAndPoints(ByVal round As Integer, ByVal seat As Integer, ByVal honba As Integer, ByVal dora As Integer, ByVal wind As Integer, ByVal shown As String)
         UI.NewGame()
-        Ke = seat : BaCount = honba
-        Assert.Equal(shown, Shows(2, dora, "1 2 3 13 14 15 20 21 22 27 27 27 8 8"))
+        KyokuCount = round : Ke = seat : BaCount = honba
+        Assert.Equal(shown, Shows(2, dora, "1 2 3 13 14 15 20 21 22 " & Replace("w w w", "w", wind) & " 8 8"))
     End Sub
 
     <Theory>
