@@ -1737,8 +1737,8 @@ HAKOU:
         Dim Ten_Temp As Integer
         If b.Count > 0 Then
             ' The number of yakuman picks the name and multiplier. One uses Man_Calc(4): 32000 for
-            ' a non-dealer, 48000 for the dealer. Two use Man_Calc(5): 40000 or 60000.
-            Call Result_Show2(YakuMan(b.Count - 1), b, Man_Calc(4 + b.Count - 1))
+            ' a non-dealer, 48000 for the dealer. Two use Man_Calc(8): 64000 or 96000.
+            Call Result_Show2(YakuMan(b.Count - 1), b, Man_Calc(4 * b.Count))
             Exit Sub
         End If
 

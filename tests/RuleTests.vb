@@ -54,7 +54,7 @@ Public Class RuleTests
     Sub TwoYakumanScoreAsDoubleYakuman()
         UI.NewGame()
         Dim shown() As String = Shows(27, -1, "27 27 27 28 28 28 29 29 29 31 31 31 33 33").Split("/"c)
-        Assert.Equal({"四暗刻", "字一色", "ダブル役満　　　40000点"}.OrderBy(Function(s) s), shown.OrderBy(Function(s) s))
+        Assert.Equal({"四暗刻", "字一色", "ダブル役満　　　64000点"}.OrderBy(Function(s) s), shown.OrderBy(Function(s) s))
     End Sub
 
     <Fact>
