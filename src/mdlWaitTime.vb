@@ -10,7 +10,7 @@ Module mdlWaitTime
         t = Environment.TickCount '現在の時間を取得
 
         Sleeping = True
-        While ((Environment.TickCount - t) < st) 'stの時間が経過するまで繰り返す
+        While (((Environment.TickCount - t) And &HFFFFFFFFL) < st) 'stの時間が経過するまで繰り返す
             'CPUを解放しないとWindowsが重くなる可能性がある
             'GUIの更新を止めない
             System.Windows.Forms.Application.DoEvents()
