@@ -75,6 +75,11 @@ Public Class frmGodHand
     Private noClose As Boolean = False
     Private Sub frmGodHand_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles MyBase.FormClosing
         If noClose Then
+            ' Disposing the form does not dispose the tile images that frmGodHand_Load loaded from
+            ' file, so they are released here.
+            For Each ctl As Control In pnlMat.Controls
+                CType(ctl, PictureBox).Image.Dispose()
+            Next
             Me.Dispose()
         Else
             e.Cancel = True

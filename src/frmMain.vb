@@ -2034,12 +2034,17 @@ HAKOU:
         Dim Rotated As Bitmap = New Bitmap(W, H)
         Dim g As Graphics = Graphics.FromImage(CType(Rotated, Image))
         Dim RotateMatrix As Drawing2D.Matrix = New Drawing2D.Matrix()
-        g.FillRectangle(New SolidBrush(BackColor), Rotated.GetBounds(GraphicsUnit.Pixel))
+        Dim Brush As SolidBrush = New SolidBrush(BackColor)
+        g.FillRectangle(Brush, Rotated.GetBounds(GraphicsUnit.Pixel))
         '回転中心点をShear分ずらす
         RotateMatrix.Translate(RadSin, CSng(0.0F))
         RotateMatrix.Rotate(CSng(Degree))
         g.Transform = RotateMatrix
         g.DrawImage(Target, New Point(0, 0))
+        Brush.Dispose() : RotateMatrix.Dispose() : g.Dispose() : Target.Dispose()
+        ' Every caller hands in the image it has just loaded from file and puts the result in its
+        ' place, so the source is released here too.
+        Source.Dispose()
         Return Rotated
     End Function
 

@@ -130,6 +130,7 @@ Public Class frmRecord
         ' Clears all 18 boxes, since a hand may hold fewer tiles than the one shown before.
         For i As Integer = 0 To 17
             Dim pic As PictureBox = pnlSelf.Controls("picSelf" & i)
+            If pic.Image IsNot Nothing Then pic.Image.Dispose()
             pic.Image = Nothing
         Next
 
