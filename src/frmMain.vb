@@ -1044,11 +1044,11 @@ Public Class frmMain
         Dim c As Integer
         Dim Temp_Pai() As Integer
         Dim Dora_Count As Integer
-        Dim Flag1 As Boolean = False
-        Dim Flag2 As Boolean = False
-        Dim DoraA(8) As Boolean
-        Dim DoraB() As Boolean = {False, False, False, False, False, False, False}
-        Dim DoraC(6) As Integer
+        Dim HasJihai As Boolean = False
+        Dim HasShuhai As Boolean = False
+        Dim NumberFlag(8) As Boolean
+        Dim JihaiFlag() As Boolean = {False, False, False, False, False, False, False}
+        Dim Kumi_Shuhai(6) As Integer
         Dim Shuhai As Integer
         Dim d As Integer
         Dim Yaochu_Pai() As Integer = {0, 8, 9, 17, 18, 26, 27, 28, 29, 30, 31, 32, 33}
@@ -1092,15 +1092,15 @@ Public Class frmMain
                 '全種類をみる
                 For c = 0 To 6
                     YaochuFlag(c) = False
-                    DoraB(c) = False
+                    JihaiFlag(c) = False
                 Next
                 '全牌検索
                 For c = 0 To 12 Step 2
                     '種類の配列を作る
-                    DoraC(c \ 2) = Temp_Pai(c) \ 9
-                    ' DoraC holds the suit 0-3 of each pair and DoraB marks honor pairs.
+                    Kumi_Shuhai(c \ 2) = Temp_Pai(c) \ 9
+                    ' Kumi_Shuhai holds the suit 0-3 of each pair and JihaiFlag marks honor pairs.
                     ' YaochuFlag marks terminal pairs, because YaochuPai has no honors.
-                    If DoraC(c \ 2) = 3 Then DoraB(c \ 2) = True
+                    If Kumi_Shuhai(c \ 2) = 3 Then JihaiFlag(c \ 2) = True
                     '混老頭用な要素がある。
                     For d = 0 To YaochuPai.Length - 1
                         If Temp_Pai(c) = YaochuPai(d) Then YaochuFlag(c \ 2) = True : Exit For
@@ -1108,7 +1108,7 @@ Public Class frmMain
                 Next
                 '字牌以外があれば，Exit For
                 For c = 0 To 6
-                    If DoraB(c) = False Then Exit For
+                    If JihaiFlag(c) = False Then Exit For
                 Next
                 If c = 7 Then
                     Yaku("2七対子") = False
@@ -1118,14 +1118,14 @@ Public Class frmMain
                 If c < 7 Then
                     '断公九
                     For c = 0 To 6
-                        If DoraB(c) Then Exit For
+                        If JihaiFlag(c) Then Exit For
                         If YaochuFlag(c) Then Exit For
                     Next
                     If c = 7 Then Yaku("1断公九") = True
 
                     '混老頭
                     For c = 0 To 6
-                        If DoraB(c) = False And YaochuFlag(c) = False Then Exit For
+                        If JihaiFlag(c) = False And YaochuFlag(c) = False Then Exit For
                     Next
                     If c = 7 Then Yaku("2混老頭") = True
 
@@ -1140,12 +1140,12 @@ Public Class frmMain
                     For c = 0 To 6
                         ' The Else covers both statements, so Shuhai ends as the suit of the last
                         ' non-honor pair.
-                        If DoraB(c) = True Then Flag1 = True Else Flag2 = True : Shuhai = DoraC(c)
+                        If JihaiFlag(c) = True Then HasJihai = True Else HasShuhai = True : Shuhai = Kumi_Shuhai(c)
                     Next
-                    If Flag1 Then
-                        If Flag2 Then
+                    If HasJihai Then
+                        If HasShuhai Then
                             For c = 0 To 6
-                                If DoraC(c) <> Shuhai And DoraB(c) = False Then Exit For
+                                If Kumi_Shuhai(c) <> Shuhai And JihaiFlag(c) = False Then Exit For
                             Next
                             ' Half flush needs at least one honor pair, at least one suited pair,
                             ' and all suited pairs in one suit.
@@ -1167,22 +1167,22 @@ Public Class frmMain
                 ' Any off-suit tile jumps to the kokushi check.
                 If Temp_Pai(c) \ 9 <> Shuhai Then GoTo Line_Label
             Next
-            Dim YellowCount As Integer = 0 '一の数
-            Dim BlueCount As Integer = 0 '九の数
+            Dim OneCount As Integer = 0 '一の数
+            Dim NineCount As Integer = 0 '九の数
             For c = 0 To 13
-                DoraA(Temp_Pai(c) Mod 9) = True
+                NumberFlag(Temp_Pai(c) Mod 9) = True
                 Select Case Temp_Pai(c) Mod 9
                     Case 0
-                        YellowCount += 1
+                        OneCount += 1
                     Case 8
-                        BlueCount += 1
+                        NineCount += 1
                 End Select
             Next
             ' All 14 tiles are in one suit, with at least three 1s and three 9s and every number
             ' present: 3 + 3 + 7 + 1 = 14.
-            If YellowCount >= 3 And BlueCount >= 3 Then
+            If OneCount >= 3 And NineCount >= 3 Then
                 For c = 0 To 8
-                    If Not DoraA(c) Then GoTo Line_Label
+                    If Not NumberFlag(c) Then GoTo Line_Label
                 Next
                 Yaku("0九蓮宝燈") = True
                 Return True
@@ -1234,35 +1234,35 @@ End_Check:
 
     Private Sub YakuCheck(ByVal CPai() As Integer)
         Dim Midori_Pai() As Integer = {PaiKind.二ソウ, PaiKind.三ソウ, PaiKind.四ソウ, PaiKind.六ソウ, PaiKind.八ソウ, PaiKind.発}
-        Dim Dora_Flag() As Boolean = {False, False, False, False, False}
+        Dim JihaiFlag() As Boolean = {False, False, False, False, False}
         Dim Complete(12) As Boolean
         Dim c, c2, d, m As Integer
         Dim Dora_Count As Integer = 0
-        Dim Dojyu As Integer = 0
+        Dim Kaze_Count As Integer = 0
         Dim Sangen As Integer = 0
-        Dim Glow As Integer = 0
+        Dim Peiko_Count As Integer = 0
         Dim Renben(2, 2) As Boolean
-        Dim FuhaiFlag() As Boolean = {False, False, False}
+        Dim SanshokuFlag() As Boolean = {False, False, False}
         Dim Kumi_Shuhai(4) As Integer
-        Dim Gensu As Integer = 0
+        Dim Shuhai As Integer = 0
         Dim JyunFlag As Boolean = False
-        Dim KanTui As Boolean = False
-        Dim Kakushu As Boolean = False
+        Dim Kanchan As Boolean = False
+        Dim Penchan As Boolean = False
         Dim Ryanmen As Boolean = False
-        Dim Code As Integer = 0
-        Dim CodeArray As ArrayList
-        CodeArray = New ArrayList
+        Dim Same_Count As Integer = 0
+        Dim ShuntsuArray As ArrayList
+        ShuntsuArray = New ArrayList
         Dim KotsuArray As ArrayList = New ArrayList
-        Dim Handoko(4) As Boolean
-        Dim YakuNow As Integer = 20
+        Dim YaochuFlag(4) As Boolean
+        Dim Total_Fu As Integer = 20
         Dim Temp1 As Integer
-        Dim TenWin As Boolean = False
-        Dim TenlessWin As Boolean = False
-        Dim Antin As Integer = 0
-        Dim YesTen As Boolean = False
-        Dim YesYesTen As Boolean = False
-        Dim Han As Integer
-        Dim Kan_Temp As Integer
+        Dim HasJihai As Boolean = False
+        Dim HasShuhai As Boolean = False
+        Dim Anko_Count As Integer = 0
+        Dim Sangen_Atama As Boolean = False
+        Dim Tanki As Boolean = False
+        Dim Kotsu_Fu As Integer
+        Dim Fu_Ratio As Integer
 
         Call Yaku_Kind()
         ' Every win here is self-drawn and closed, so this yaku always scores.
@@ -1324,7 +1324,7 @@ End_Check:
                             Yaku("1東") = True
                         End If
 
-                        Dojyu += 1
+                        Kaze_Count += 1
                     Case PaiKind.南
                         If KyokuCount \ 4 = 1 Then
                             If Ke Mod 4 = 3 Then
@@ -1335,23 +1335,23 @@ End_Check:
                         ElseIf Ke Mod 4 = 3 Then
                             Yaku("1南") = True
                         End If
-                        Dojyu += 1
+                        Kaze_Count += 1
                     Case PaiKind.西
                         If Ke Mod 4 = 2 Then
                             Yaku("1西") = True
                         End If
-                        Dojyu += 1
+                        Kaze_Count += 1
                     Case PaiKind.北
                         If Ke Mod 4 = 1 Then
                             Yaku("1北") = True
                         End If
-                        Dojyu += 1
+                        Kaze_Count += 1
                 End Select
             End If
         Next
         '大四喜
-        Select Case Dojyu
-            ' Dojyu counts wind triplets. Four give 大四喜, and three with a wind head give 小四喜.
+        Select Case Kaze_Count
+            ' Four wind triplets give 大四喜, and three with a wind head give 小四喜.
             Case 4
                 Yaku("0大四喜") = True
             Case 3
@@ -1393,20 +1393,20 @@ End_Check:
         End Select
 
         '順子の一覧
-        CodeArray.Clear()
+        ShuntsuArray.Clear()
         For c = 0 To 3
-            If Kumi(c, 3) = 1 Then CodeArray.Add(Kumi(c, 0))
+            If Kumi(c, 3) = 1 Then ShuntsuArray.Add(Kumi(c, 0))
         Next
-        If CodeArray.Count > 0 Then
+        If ShuntsuArray.Count > 0 Then
             '一盃口，二盃口
-            For c = 0 To CodeArray.Count - 2
-                For d = c + 1 To CodeArray.Count - 1
+            For c = 0 To ShuntsuArray.Count - 2
+                For d = c + 1 To ShuntsuArray.Count - 1
                     ' Each equal pair of runs adds one. Two identical runs give 1 (一盃口), and two
                     ' separate identical pairs give 2 (二盃口).
-                    If CodeArray(c) = CodeArray(d) Then Glow += 1
+                    If ShuntsuArray(c) = ShuntsuArray(d) Then Peiko_Count += 1
                 Next
             Next
-            Select Case Glow
+            Select Case Peiko_Count
                 Case 1
                     Yaku("1一盃口") = True
                 Case 2
@@ -1420,13 +1420,13 @@ End_Check:
                     Renben(c, d) = False
                 Next
             Next
-            For c = 0 To CodeArray.Count - 1
+            For c = 0 To ShuntsuArray.Count - 1
                 '数を９で割る(萬子・筒子・索子)
-                m = CodeArray(c) \ 9
+                m = ShuntsuArray(c) \ 9
                 ' Since 9 is a multiple of 3, kind mod 3 = 0 exactly when the run starts on 1, 4
                 ' or 7. For example, 12 (4-pin) sets Renben(1, 1).
-                If CodeArray(c) Mod 3 = 0 Then
-                    Renben(m, (CodeArray(c) Mod 9) \ 3) = True
+                If ShuntsuArray(c) Mod 3 = 0 Then
+                    Renben(m, (ShuntsuArray(c) Mod 9) \ 3) = True
                 End If
             Next
             For c = 0 To 2
@@ -1440,23 +1440,23 @@ End_Check:
             Next
 
             '三色同順
-            For c = 0 To CodeArray.Count - 3
+            For c = 0 To ShuntsuArray.Count - 3
                 For d = 0 To 2
-                    FuhaiFlag(d) = False
+                    SanshokuFlag(d) = False
                 Next
-                Code = 0
-                Temp1 = CodeArray(c) Mod 9
-                For d = 0 To CodeArray.Count - 1
-                    If CodeArray(d) Mod 9 = Temp1 Then
+                Same_Count = 0
+                Temp1 = ShuntsuArray(c) Mod 9
+                For d = 0 To ShuntsuArray.Count - 1
+                    If ShuntsuArray(d) Mod 9 = Temp1 Then
                         ' This marks the suits of runs with the same starting number. All three
                         ' suits give 三色同順.
-                        FuhaiFlag(CodeArray(d) \ 9) = True
-                        Code += 1
+                        SanshokuFlag(ShuntsuArray(d) \ 9) = True
+                        Same_Count += 1
                     End If
                 Next
-                If Code >= 3 Then
+                If Same_Count >= 3 Then
                     For d = 0 To 2
-                        If FuhaiFlag(d) = False Then Exit For
+                        If SanshokuFlag(d) = False Then Exit For
                     Next
                     If d = 3 Then Yaku("2三色同順") = True
                 End If
@@ -1471,18 +1471,18 @@ End_Check:
 
         '混一色：字牌を含む一色
         For c = 0 To 4
-            ' Suit 3 is honors. Gensu keeps the suit of the last suited group.
+            ' Suit 3 is honors. Shuhai keeps the suit of the last suited group.
             If Kumi_Shuhai(c) = 3 Then
-                TenWin = True
+                HasJihai = True
             Else
-                TenlessWin = True
-                Gensu = Kumi_Shuhai(c)
+                HasShuhai = True
+                Shuhai = Kumi_Shuhai(c)
             End If
         Next
-        If TenWin Then
-            If TenlessWin Then
+        If HasJihai Then
+            If HasShuhai Then
                 For c = 0 To 4
-                    If Kumi_Shuhai(c) <> Gensu And Kumi_Shuhai(c) <> 3 Then Exit For
+                    If Kumi_Shuhai(c) <> Shuhai And Kumi_Shuhai(c) <> 3 Then Exit For
                 Next
                 If c = 5 Then
                     Yaku("3混一色") = True
@@ -1505,43 +1505,43 @@ End_Check:
 
         '組の中にある么九牌を発見
         For c = 0 To 4
-            Handoko(c) = False : Dora_Flag(c) = False
+            YaochuFlag(c) = False : JihaiFlag(c) = False
         Next
         'アタマ
-        If Kumi_Atama \ 9 = 3 Then Dora_Flag(4) = True : JyunFlag = True
+        If Kumi_Atama \ 9 = 3 Then JihaiFlag(4) = True : JyunFlag = True
         For c = 0 To YaochuPai.Length - 1
-            If Kumi_Atama = YaochuPai(c) Then Handoko(4) = True : Exit For
+            If Kumi_Atama = YaochuPai(c) Then YaochuFlag(4) = True : Exit For
         Next
         '中央
         For d = 0 To 3
-            If Kumi(d, 0) \ 9 = 3 Then Dora_Flag(d) = True : JyunFlag = True
+            If Kumi(d, 0) \ 9 = 3 Then JihaiFlag(d) = True : JyunFlag = True
             For c = 0 To YaochuPai.Length - 1
                 If Kumi(d, 0) = YaochuPai(c) Or Kumi(d, 2) = YaochuPai(c) Then
-                    Handoko(d) = True : Exit For
+                    YaochuFlag(d) = True : Exit For
                 End If
             Next
         Next
         '純全帯公チェック
         For c = 0 To 4
-            If Handoko(c) = False Then Exit For
+            If YaochuFlag(c) = False Then Exit For
         Next
         ' All five groups have a terminal, and therefore no honors, which gives 純全帯公.
         If c = 5 Then Yaku("3純全帯公") = True
 
         For c = 0 To 4
-            If Dora_Flag(c) = False Then Exit For
+            If JihaiFlag(c) = False Then Exit For
         Next
         '全帯公チェック
         If c < 5 And JyunFlag Then
             For c = 0 To 4
-                If Dora_Flag(c) = False And Handoko(c) = False Then Exit For
+                If JihaiFlag(c) = False And YaochuFlag(c) = False Then Exit For
             Next
             If c = 5 Then Yaku("2全帯公") = True
         Else
             '断公九
             For c = 0 To 4
-                If Dora_Flag(c) Then Exit For
-                If Handoko(c) Then Exit For
+                If JihaiFlag(c) Then Exit For
+                If YaochuFlag(c) Then Exit For
             Next
             If c = 5 Then Yaku("1断公九") = True
         End If
@@ -1550,29 +1550,29 @@ End_Check:
         '暗刻カウント
         For c = 0 To 3
             ' No tile comes from another player here, so every triplet counts as concealed.
-            If Kumi(c, 3) = 0 Then Antin += 1
+            If Kumi(c, 3) = 0 Then Anko_Count += 1
         Next
         '四暗刻と３暗刻チェック
-        Select Case Antin
+        Select Case Anko_Count
             Case 4
                 Yaku("0四暗刻") = True
-                ' Handoko is rebuilt from first tiles only. 清老頭 needs a terminal head and four
+                ' YaochuFlag is rebuilt from first tiles only. 清老頭 needs a terminal head and four
                 ' terminal triplets.
                 For c = 0 To 4
-                    Handoko(c) = False
+                    YaochuFlag(c) = False
                 Next
                 For c = 0 To YaochuPai.Length - 1
-                    If Kumi_Atama = YaochuPai(c) Then Handoko(4) = True : Exit For
+                    If Kumi_Atama = YaochuPai(c) Then YaochuFlag(4) = True : Exit For
                 Next
-                If Handoko(4) Then
+                If YaochuFlag(4) Then
                     For d = 0 To 3
                         For c = 0 To YaochuPai.Length - 1
-                            If Kumi(d, 0) = YaochuPai(c) Then Handoko(d) = True : Exit For
+                            If Kumi(d, 0) = YaochuPai(c) Then YaochuFlag(d) = True : Exit For
                         Next
                     Next
                     '清老頭条件チェック
                     For c = 0 To 3
-                        If Handoko(c) = False Then Exit For
+                        If YaochuFlag(c) = False Then Exit For
                     Next
                     If c = 4 Then Yaku("0清老頭") = True
                 End If
@@ -1588,40 +1588,40 @@ End_Check:
         '三色同刻
         If KotsuArray.Count >= 3 Then
             For c = 0 To KotsuArray.Count - 3
-                Code = 0
+                Same_Count = 0
                 Temp1 = KotsuArray(c) Mod 9
                 For d = 0 To KotsuArray.Count - 1
                     ' Only suited triplets count. Three with the same number give 三色同刻.
                     If KotsuArray(d) Mod 9 = Temp1 And KotsuArray(d) \ 9 < 3 Then
-                        Code += 1
+                        Same_Count += 1
                     End If
                 Next
-                If Code = 3 Then Yaku("2三色同刻") = True
+                If Same_Count = 3 Then Yaku("2三色同刻") = True
             Next
         End If
 
 
         '符計算
-        Han = 4
+        Kotsu_Fu = 4
 
-        ' Han multiplies triplet fu: simple triplet 4, terminal or honor triplet 8, simple kan 16,
-        ' terminal or honor kan 32.
-        YesTen = False : YesYesTen = False : Kakushu = False
+        ' Fu_Ratio multiplies Kotsu_Fu, a simple triplet's 4 fu: terminal or honor triplet 8, simple
+        ' kan 16, terminal or honor kan 32.
+        Sangen_Atama = False : Tanki = False : Penchan = False
         '副底20符
-        YakuNow = 20
+        Total_Fu = 20
         Select Case Kumi_Atama
             Case 31, 32, 33
                 ' Kinds 31-33 are 白発中. A dragon head adds 2 fu.
-                YesTen = True : YakuNow += 2
+                Sangen_Atama = True : Total_Fu += 2
         End Select
 
         ' A head of the winning kind means a pair wait, worth 2 fu.
-        If Kumi_Atama = AgariPai Then YesYesTen = True
+        If Kumi_Atama = AgariPai Then Tanki = True
 
         For c = 0 To 3
             Select Case Kumi(c, 3)
                 Case 0
-                    If Handoko(c) Or Kumi(c, 0) \ 9 = 3 Then
+                    If YaochuFlag(c) Or Kumi(c, 0) \ 9 = 3 Then
                         ' d reaches Kan_Count + 1 only when the triplet is not a kan. With no kans
                         ' the loop is skipped and d = 0 = Kan_Count + 1.
                         For d = 0 To Kan_Count
@@ -1631,9 +1631,9 @@ End_Check:
                         Next
                         '么九牌の刻子
                         If d = Kan_Count + 1 Then
-                            Kan_Temp = 2
+                            Fu_Ratio = 2
                         Else '么九牌の槓子
-                            Kan_Temp = 8
+                            Fu_Ratio = 8
                         End If
                     Else
                         For d = 0 To Kan_Count
@@ -1643,32 +1643,32 @@ End_Check:
                         Next
                         '中張牌の刻子
                         If d = Kan_Count + 1 Then
-                            Kan_Temp = 1
+                            Fu_Ratio = 1
                         Else '中張牌の槓子
-                            Kan_Temp = 4
+                            Fu_Ratio = 4
                         End If
                     End If
-                    YakuNow += Han * Kan_Temp
+                    Total_Fu += Kotsu_Fu * Fu_Ratio
                 Case 1
                     ' An edge wait is a win on a 3 (mod 9 = 2) with a 1-2-3 run, or on a 7 (mod 9
                     ' = 6) with a 7-8-9 run.
                     Select Case AgariPai Mod 9
                         Case 2
                             If Kumi(c, 0) Mod 9 = 0 Then
-                                Kakushu = True : '辺張
+                                Penchan = True : '辺張
                             End If
                         Case 6
                             If (Kumi(c, 2) Mod 9) = 8 Then
-                                Kakushu = True : '辺張
+                                Penchan = True : '辺張
                             End If
                     End Select
 
                     ' A win on the middle tile is a closed wait. A win on an end tile is two-sided
                     ' unless an edge was seen.
                     If Kumi(c, 1) = AgariPai Then
-                        KanTui = True
+                        Kanchan = True
                     Else
-                        If Kakushu = False Then
+                        If Penchan = False Then
                             If Kumi(c, 0) = AgariPai Or Kumi(c, 2) = AgariPai Then
                                 Ryanmen = True
                             End If
@@ -1680,7 +1680,7 @@ End_Check:
 
         ' Pinfu needs a two-sided wait, no dragon head and no triplets.
         If Ryanmen Then
-            If YesTen = False Then
+            If Sangen_Atama = False Then
                 For c = 0 To 3
                     If Kumi(c, 3) = 0 Then Exit For
                 Next
@@ -1691,54 +1691,54 @@ End_Check:
 
         Else
             ' A pair, edge or closed wait adds 2 fu. Any other wait adds nothing.
-            If YesYesTen = False Then
-                If Kakushu Then GoTo INFU
-                If KanTui = False Then GoTo HAKOU
+            If Tanki = False Then
+                If Penchan Then GoTo INFU
+                If Kanchan = False Then GoTo HAKOU
             End If
 INFU:
-            YakuNow += 2
+            Total_Fu += 2
         End If
 
 HAKOU:
         ' Tsumo adds 2 fu except with pinfu. For example, dragon head + closed wait + one simple
         ' triplet gives 20+2+2+4+2 = 30.
-        If Yaku("1平和") = False Then YakuNow += 2
+        If Yaku("1平和") = False Then Total_Fu += 2
 
-        Call Result(YakuNow)
+        Call Result(Total_Fu)
     End Sub
 
     Private Sub Result(ByVal Total_Fu As Integer)
-        Dim Ten As DictionaryEntry
+        Dim YakuEntry As DictionaryEntry
         Dim total_han As Integer = 0
-        Dim b As ArrayList = New ArrayList
+        Dim YakuMan_List As ArrayList = New ArrayList
         Dim han As Integer
         Dim s As String
         '役満
         Dim YakuMan() As String = {"役満", "ダブル役満", "トリプル役満"}
-        b.Clear()
+        YakuMan_List.Clear()
         Dim e As IDictionaryEnumerator = Yaku.GetEnumerator
         While e.MoveNext
-            Ten = e.Current
+            YakuEntry = e.Current
             '成立している
-            If Ten.Value Then
+            If YakuEntry.Value Then
                 ' A dora key holds the count before ドラ, so "3ドラ" is 3 han.
-                If InStr(Ten.Key, "ドラ") > 0 Then
+                If InStr(YakuEntry.Key, "ドラ") > 0 Then
                     s = "ドラ"
-                    han = Replace(Ten.Key, "ドラ", "")
+                    han = Replace(YakuEntry.Key, "ドラ", "")
                 Else
-                    s = Mid(Ten.Key, 2)
-                    han = Ten.Key.Substring(0, 1)
+                    s = Mid(YakuEntry.Key, 2)
+                    han = YakuEntry.Key.Substring(0, 1)
                 End If
                 total_han += han
-                If han = 0 Then b.Add(s)
+                If han = 0 Then YakuMan_List.Add(s)
             End If
         End While
 
         Dim Ten_Temp As Integer
-        If b.Count > 0 Then
+        If YakuMan_List.Count > 0 Then
             ' The number of yakuman picks the name and multiplier. One uses Man_Calc(4): 32000 for
             ' a non-dealer, 48000 for the dealer. Two use Man_Calc(8): 64000 or 96000.
-            Call Result_Show2(YakuMan(b.Count - 1), b, Man_Calc(4 * b.Count))
+            Call Result_Show2(YakuMan(YakuMan_List.Count - 1), YakuMan_List, Man_Calc(4 * YakuMan_List.Count))
             Exit Sub
         End If
 
@@ -1799,39 +1799,39 @@ HAKOU:
 
     Private Sub Result_Show1(ByVal Name As String, ByVal YakuList As Hashtable, ByVal Total_Ten As Integer)
         Dim c As Integer
-        Dim Ten As DictionaryEntry
-        Dim house As Integer
+        Dim YakuEntry As DictionaryEntry
+        Dim han As Integer
         Dim s As String
-        Dim Ten_Count(28) As Object
-        Ten_Count(0) = "門前清自摸和"
-        Ten_Count(1) = "ドラ"
-        Ten_Count(2) = "海底摸月"
-        Ten_Count(3) = "嶺上開花"
-        Ten_Count(4) = "東"
-        Ten_Count(5) = "ダブ東"
-        Ten_Count(6) = "南"
-        Ten_Count(7) = "ダブ南"
-        Ten_Count(8) = "西"
-        Ten_Count(9) = "北"
-        Ten_Count(10) = "白"
-        Ten_Count(11) = "発"
-        Ten_Count(12) = "中"
-        Ten_Count(13) = "平和"
-        Ten_Count(14) = "断公九"
-        Ten_Count(15) = "一盃口"
-        Ten_Count(16) = "七対子"
-        Ten_Count(17) = "小三元"
-        Ten_Count(18) = "全帯公"
-        Ten_Count(19) = "一気通貫"
-        Ten_Count(20) = "三色同順"
-        Ten_Count(21) = "三色同刻"
-        Ten_Count(22) = "三暗刻"
-        Ten_Count(23) = "混老頭"
-        Ten_Count(24) = "三槓子"
-        Ten_Count(25) = "混一色"
-        Ten_Count(26) = "純全帯公"
-        Ten_Count(27) = "二盃口"
-        Ten_Count(28) = "清一色"
+        Dim Yaku_Order(28) As Object
+        Yaku_Order(0) = "門前清自摸和"
+        Yaku_Order(1) = "ドラ"
+        Yaku_Order(2) = "海底摸月"
+        Yaku_Order(3) = "嶺上開花"
+        Yaku_Order(4) = "東"
+        Yaku_Order(5) = "ダブ東"
+        Yaku_Order(6) = "南"
+        Yaku_Order(7) = "ダブ南"
+        Yaku_Order(8) = "西"
+        Yaku_Order(9) = "北"
+        Yaku_Order(10) = "白"
+        Yaku_Order(11) = "発"
+        Yaku_Order(12) = "中"
+        Yaku_Order(13) = "平和"
+        Yaku_Order(14) = "断公九"
+        Yaku_Order(15) = "一盃口"
+        Yaku_Order(16) = "七対子"
+        Yaku_Order(17) = "小三元"
+        Yaku_Order(18) = "全帯公"
+        Yaku_Order(19) = "一気通貫"
+        Yaku_Order(20) = "三色同順"
+        Yaku_Order(21) = "三色同刻"
+        Yaku_Order(22) = "三暗刻"
+        Yaku_Order(23) = "混老頭"
+        Yaku_Order(24) = "三槓子"
+        Yaku_Order(25) = "混一色"
+        Yaku_Order(26) = "純全帯公"
+        Yaku_Order(27) = "二盃口"
+        Yaku_Order(28) = "清一色"
 
         ' Each honba adds 300.
         Total_Ten += (mdlProperty.BaCount * 300)
@@ -1841,23 +1841,23 @@ HAKOU:
         If Total_Ten >= Total_Ten_K Then
             Total_Ten_K = Total_Ten
             Me.Tag = ""
-            ' The Ten_Count order fixes the order of the yaku lines.
+            ' Yaku_Order fixes the order of the yaku lines.
             For c = 0 To 28
                 Dim e As IDictionaryEnumerator = YakuList.GetEnumerator
                 While e.MoveNext
-                    Ten = e.Current
+                    YakuEntry = e.Current
                     ' A key matches when removing the name leaves only the han digit. "1東" matches
                     ' 東, but "2ダブ東" leaves "2ダブ", so 東 does not also list ダブ東.
-                    If IsNumeric(Replace(Ten.Key, Ten_Count(c), "")) Then
-                        If Ten.Value = True Then
-                            If InStr(Ten.Key, "ドラ") > 0 Then
+                    If IsNumeric(Replace(YakuEntry.Key, Yaku_Order(c), "")) Then
+                        If YakuEntry.Value = True Then
+                            If InStr(YakuEntry.Key, "ドラ") > 0 Then
                                 s = "ドラ"
-                                house = Replace(Ten.Key, "ドラ", "")
+                                han = Replace(YakuEntry.Key, "ドラ", "")
                             Else
-                                s = Mid(Ten.Key, 2)
-                                house = Ten.Key.Substring(0, 1)
+                                s = Mid(YakuEntry.Key, 2)
+                                han = YakuEntry.Key.Substring(0, 1)
                             End If
-                            Me.Tag &= s & " " & house & "翻" & vbCrLf
+                            Me.Tag &= s & " " & han & "翻" & vbCrLf
                         End If
                     End If
                 End While
