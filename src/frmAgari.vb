@@ -44,9 +44,9 @@ AGAIN:  For i = 1 To Get_Score \ Slot_Num(Slot_N_Item)
         Slot_N_Item = Slot_N_Item + 1
         If Slot_N_Item = 5 Then GoTo JPN0
         GoTo AGAIN
-JPN0:   ':::残りの要素は空き(5)
+JPN0:   ':::残りの要素は空き(スカ)
         For i = Slot_N_RunJudge To 4
-            Slot_Item(i) = 5
+            Slot_Item(i) = ItemName.スカ
         Next
         ':::ランダム生成
         For i = 0 To 100
@@ -100,8 +100,8 @@ JPN0:   ':::残りの要素は空き(5)
         btnStop.Visible = False
         btnNext.Visible = True
         ' Count is not advanced after StopButton is set, so the award matches the image that ends
-        ' up shown. A value of 5 awards nothing.
-        If Slot_Item(Count) = 5 Then Exit Sub
+        ' up shown. スカ awards nothing.
+        If Slot_Item(Count) = ItemName.スカ Then Exit Sub
         For i = 0 To 9
             If Item_Have(i) = -1 Then Exit For
         Next i

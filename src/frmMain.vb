@@ -26,7 +26,7 @@ Public Class frmMain
     Private Kumi_Atama As Integer
     Private Kumi(3, 3) As Integer
     Private Yaku As Hashtable = New Hashtable
-    Private YaochuPai() As Integer = {0, 8, 9, 17, 18, 26}
+    Private YaochuPai() As Integer = {PaiKind.一マン, PaiKind.九マン, PaiKind.一ピン, PaiKind.九ピン, PaiKind.一ソウ, PaiKind.九ソウ}
     Private Oya As Boolean = False
     Private DoraPai(4) As Integer
     Private DoraCount As Integer = 0
@@ -930,7 +930,7 @@ Public Class frmMain
                             Search += 1
                         Else
                             '字牌なら順子とはならない
-                            If FindedA(0) >= 27 Then Exit Do
+                            If FindedA(0) >= PaiKind.東 Then Exit Do
                             ' Numbers 8 and 9 of a suit (kind mod 9 of 7 or 8) cannot start a run.
                             ' For example, kind 16 is 8-pin.
                             If FindedA(0) Mod 9 >= 7 Then Exit Do
@@ -1051,7 +1051,8 @@ Public Class frmMain
         Dim Kumi_Shuhai(6) As Integer
         Dim Shuhai As Integer
         Dim d As Integer
-        Dim Yaochu_Pai() As Integer = {0, 8, 9, 17, 18, 26, 27, 28, 29, 30, 31, 32, 33}
+        Dim Yaochu_Pai() As Integer = {PaiKind.一マン, PaiKind.九マン, PaiKind.一ピン, PaiKind.九ピン, PaiKind.一ソウ, PaiKind.九ソウ, _
+            PaiKind.東, PaiKind.南, PaiKind.西, PaiKind.北, PaiKind.白, PaiKind.発, PaiKind.中}
         Dim YaochuFlag() As Boolean = {False, False, False, False, False, False, False}
         Dim KokushiFlag(12) As Boolean
 
@@ -1610,8 +1611,8 @@ End_Check:
         '副底20符
         Total_Fu = 20
         Select Case Kumi_Atama
-            Case 31, 32, 33
-                ' Kinds 31-33 are 白発中. A dragon head adds 2 fu.
+            Case PaiKind.白, PaiKind.発, PaiKind.中
+                ' A dragon head adds 2 fu.
                 Sangen_Atama = True : Total_Fu += 2
         End Select
 
@@ -1886,7 +1887,7 @@ HAKOU:
         Dim container As PictureBox = CType(sender, PictureBox)
         Dim Have As Integer = Replace(container.Name, "picItem", "")
         Select Case Item_Have(Have)
-            Case 0 'ゴッドハンド「好きな牌をゲットできる」
+            Case ItemName.ゴッドハンド '「好きな牌をゲットできる」
                 ' Items wait while a pair is half open, a discard is pending, or another item is
                 ' active.
                 If Two = False And Dump = False And Recycle = False And SuperEye = False Then
@@ -1908,7 +1909,7 @@ HAKOU:
                     Next
                     lblItemName.Text = ""
                 End If
-            Case 1 'スケルトン「すべての牌を一定時間透視する」
+            Case ItemName.スケルトン '「すべての牌を一定時間透視する」
                 If Two = False And Dump = False And Recycle = False And SuperEye = False Then
                     UseItem(container, Have)
                     Dim PaiCtl As Control
@@ -1931,7 +1932,7 @@ HAKOU:
                     Next
                     lblItemName.Text = ""
                 End If
-            Case 2 'イナヅモ「めくった１牌の相手を探し当てる」
+            Case ItemName.イナヅモ '「めくった１牌の相手を探し当てる」
                 ' This item needs the first tile of a pair to be open.
                 If Two = True And SuperEye = False Then
                     UseItem(container, Have)
@@ -1949,7 +1950,7 @@ HAKOU:
                     Next
                     lblItemName.Text = ""
                 End If
-            Case 3 'リサイクル「捨てた牌をゲットできる」
+            Case ItemName.リサイクル '「捨てた牌をゲットできる」
                 If pnlDump.Controls.Count > 0 Then
                     If Two = False And Dump = False And Kan_OneGet = False And Recycle = False And SuperEye = False Then
                         ' The item works only at exactly 13 tiles with nothing pending. Recycle
@@ -1960,7 +1961,7 @@ HAKOU:
                         End If
                     End If
                 End If
-            Case 4 'スーパーアイ「好きな牌を透視できる」
+            Case ItemName.スーパーアイ '「好きな牌を透視できる」
                 If Dump = False And Recycle = False And SuperEye = False Then
                     UseItem(container, Have)
                     ' The next mat click becomes a peek.
@@ -2049,8 +2050,7 @@ HAKOU:
     End Function
 
     Private Shared Function ToRadian(ByVal Degrees As Double) As Double
-        ' This factor is π/180.
-        ToRadian = (0.017453292519943295 * Degrees)
+        ToRadian = (Math.PI / 180 * Degrees)
     End Function
 
     Private Sub btnEnd_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnEnd.Click
