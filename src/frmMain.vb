@@ -89,7 +89,7 @@ Public Class frmMain
         For c = 0 To 135
             ' This makes 136 tiles, four copies of each of the 34 kinds: 0-8 man, 9-17 pin, 18-26
             ' sou and 27-33 honors. For example, tile 57 is kind 14.
-            Pai(c) = Int(c \ 4)
+            Pai(c) = c \ 4
             ' The angle belongs to the tile index for the whole hand. Every face-up or face-down
             ' redraw reuses it, so a tile keeps its tilt.
             Kakudo(c) = Rand.Next(360)
@@ -757,12 +757,10 @@ Public Class frmMain
         End If
 
         '無効ゲーム成立
-        Dim Message As Integer
         ' A special hand that does not also split into four groups is scored with 25 fu. For the
         ' yakuman the fu value is not used.
         If InValid And Not Agari Then
-            Message = 25
-            Call Result(Message)
+            Call Result(25)
         Else
             'チョンボ
             If Not Agari Then
@@ -798,7 +796,6 @@ Public Class frmMain
             mdlProperty.BaCount = 0
         End If
 
-        Dim Agari_Form As frmAgari = New frmAgari()
         My.Forms.frmAgari.ShowDialog()
 
         '和がったなら
@@ -812,7 +809,7 @@ Public Class frmMain
             sr.WriteLine(Tag)
 
             '最初の設定
-            For c = 0 To 18 Step 1
+            For c = 0 To 18
                 ' There are 19 entries: 15 hand slots plus one per kan. 1000 fills the unused
                 ' ones, sorts last and ends the written list.
                 Result_Pai(c) = 1000
@@ -857,7 +854,6 @@ Public Class frmMain
 
         mdlProperty.BaCount = 0
 
-        Dim Agari_Form As frmAgari = New frmAgari()
         My.Forms.frmAgari.ShowDialog()
         mdlProperty.Score = mdlProperty.Score + Total_Ten_K
         noClose = True
@@ -875,7 +871,6 @@ Public Class frmMain
         Dim FindedA, FindedB As ArrayList
         FindedA = New ArrayList : FindedB = New ArrayList
         Dim Search As Integer = 0
-        Agari_Judge = False
 
         '手牌を複製して並び変える。
         Temp_Pai = Self_Pai.Clone()
@@ -2033,13 +2028,13 @@ HAKOU:
             Target.Width * Math.Sin(ToRadian(Degree)))
         '余白のある画像を作成（背景色）
         Dim Rotated As Bitmap = New Bitmap(W, H)
-        Dim g As Graphics = Graphics.FromImage(CType(Rotated, Image))
+        Dim g As Graphics = Graphics.FromImage(Rotated)
         Dim RotateMatrix As Drawing2D.Matrix = New Drawing2D.Matrix()
         Dim Brush As SolidBrush = New SolidBrush(BackColor)
         g.FillRectangle(Brush, Rotated.GetBounds(GraphicsUnit.Pixel))
         '回転中心点をShear分ずらす
-        RotateMatrix.Translate(RadSin, CSng(0.0F))
-        RotateMatrix.Rotate(CSng(Degree))
+        RotateMatrix.Translate(RadSin, 0.0F)
+        RotateMatrix.Rotate(Degree)
         g.Transform = RotateMatrix
         g.DrawImage(Target, New Point(0, 0))
         Brush.Dispose() : RotateMatrix.Dispose() : g.Dispose() : Target.Dispose()

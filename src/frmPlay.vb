@@ -28,16 +28,14 @@ Public Class frmPlay
         lbl4a.Top = lbl3b.Top + lbl3b.Height + 10
         Dim i As Integer = 0
         Do While i <= 4
-            Dim pic As PictureBox = pnlMain.Controls("picItem" & _
-                CStr(i))
+            Dim pic As PictureBox = pnlMain.Controls("picItem" & i)
             pic.Left = Left + 10
             ' Each picture is 50 high with 5 above it, so picture 2 starts 115 below the heading.
             pic.Top = lbl4a.Top + lbl4a.Height + (i * 50) + (5 * (i + 1))
             ' Image i must match picItem i, so ImageListItem needs at least five images.
             pic.Image = My.Forms.frmMain.ImageListItem.Images(i)
 
-            Dim lbl As Label = pnlMain.Controls("lblItem" & _
-                CStr(i))
+            Dim lbl As Label = pnlMain.Controls("lblItem" & i)
             lbl.Left = pic.Left + pic.Width + 20
             lbl.Top = pic.Top
 
