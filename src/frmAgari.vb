@@ -39,12 +39,12 @@ Public Class frmAgari
 AGAIN:  For i = 1 To Get_Score \ Slot_Num(Slot_N_Item)
             Slot_Item(Slot_N_RunJudge) = Slot_N_Item
             Slot_N_RunJudge = Slot_N_RunJudge + 1
-            If Slot_N_RunJudge = 4 Then GoTo JPN0
+            If Slot_N_RunJudge = 4 Then GoTo FILL_REST
         Next
         Slot_N_Item = Slot_N_Item + 1
-        If Slot_N_Item = 5 Then GoTo JPN0
+        If Slot_N_Item = 5 Then GoTo FILL_REST
         GoTo AGAIN
-JPN0:   ':::残りの要素は空き(スカ)
+FILL_REST: ':::残りの要素は空き(スカ)
         For i = Slot_N_RunJudge To 4
             Slot_Item(i) = ItemName.スカ
         Next

@@ -2,8 +2,8 @@ Public Class frmGodHand
 
     Private Sub frmGodHand_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Dim pic As PictureBox
-        Dim a() As Boolean
-        ReDim a(33)
+        Dim OnMat() As Boolean
+        ReDim OnMat(33)
         Dim ctl As Control
 
         '画像作成
@@ -30,7 +30,7 @@ Public Class frmGodHand
 
         '対応番号の表示中フラグを下ろしておく
         For i = 0 To 33
-            a(i) = False
+            OnMat(i) = False
         Next
 
         '表示中の画像の番号を確認
@@ -39,12 +39,12 @@ Public Class frmGodHand
             ' Main board controls must be named picPai plus a number, and Pai of that number must
             ' be 0 to 33.
             p = CInt(Replace(ctl.Name, "picPai", ""))
-            a(frmMain.Pai(p)) = True
+            OnMat(frmMain.Pai(p)) = True
         Next
 
         '対応番号が表示されていなければ表示しない
         For i = 0 To 33
-            If a(i) = False Then
+            If OnMat(i) = False Then
                 pnlMat.Controls("picPai" & i).Visible = False
             End If
         Next

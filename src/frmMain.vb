@@ -678,13 +678,13 @@ Public Class frmMain
         End Select
     End Sub
 
-    Private Sub Dump_Make(ByVal tmp As String, ByVal valPai As Integer)
+    Private Sub Dump_Make(ByVal Pai_Name As String, ByVal valPai As Integer)
         Dim pic As PictureBox = New PictureBox
         pnlDump.Controls.Add(pic)
         With pic
             .Name = "picDump" & Dump_Count
             .SizeMode = PictureBoxSizeMode.AutoSize
-            .Image = Image.FromFile(tmp)
+            .Image = Image.FromFile(Pai_Name)
             .Width = Me.PAI_WIDTH
             .Height = Me.PAI_HEIGHT
             ' There are 15 discards per row. For example, discard 17 goes to column 2 of row 1.
@@ -1161,7 +1161,7 @@ Public Class frmMain
             '一色かどうか
             For c = 0 To 13
                 ' Any off-suit tile jumps to the kokushi check.
-                If Temp_Pai(c) \ 9 <> Shuhai Then GoTo Line_Label
+                If Temp_Pai(c) \ 9 <> Shuhai Then GoTo Kokushi_Check
             Next
             Dim OneCount As Integer = 0 '一の数
             Dim NineCount As Integer = 0 '九の数
@@ -1178,14 +1178,14 @@ Public Class frmMain
             ' present: 3 + 3 + 7 + 1 = 14.
             If OneCount >= 3 And NineCount >= 3 Then
                 For c = 0 To 8
-                    If Not NumberFlag(c) Then GoTo Line_Label
+                    If Not NumberFlag(c) Then GoTo Kokushi_Check
                 Next
                 Yaku("0九蓮宝燈") = True
                 Return True
             End If
         End If
 
-Line_Label:
+Kokushi_Check:
         '国士無双の発見
         Do
             ' The first adjacent pair is taken as the head, since kokushi has exactly one pair.
@@ -1688,14 +1688,14 @@ End_Check:
         Else
             ' A pair, edge or closed wait adds 2 fu. Any other wait adds nothing.
             If Tanki = False Then
-                If Penchan Then GoTo INFU
-                If Kanchan = False Then GoTo HAKOU
+                If Penchan Then GoTo WAIT_FU
+                If Kanchan = False Then GoTo TSUMO_FU
             End If
-INFU:
+WAIT_FU:
             Total_Fu += 2
         End If
 
-HAKOU:
+TSUMO_FU:
         ' Tsumo adds 2 fu except with pinfu. For example, dragon head + closed wait + one simple
         ' triplet gives 20+2+2+4+2 = 30.
         If Yaku("1平和") = False Then Total_Fu += 2

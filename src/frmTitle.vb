@@ -7,7 +7,7 @@ Public Class frmTitle
         Dim HandSet As Integer
         Dim j As Integer
         Dim Random As New System.Random()
-        Dim x As System.IO.StreamReader
+        Dim sr As System.IO.StreamReader
         Dim Item_Count As Integer = 0
         Dim KyokuEnd As Integer
 
@@ -28,16 +28,16 @@ Public Class frmTitle
             ' custom.txt is read line by line: the sort flag, the flip count, then five per-item
             ' counts for item indexes 0 to 4. The counts together must not exceed the ten
             ' Item_Have slots.
-            x = New System.IO.StreamReader(DATA_PATH + "custom.txt", System.Text.Encoding.GetEncoding("Shift-JIS"))
-            Ba_Pai_Sort = x.ReadLine
-            HandSet = x.ReadLine
+            sr = New System.IO.StreamReader(DATA_PATH + "custom.txt", System.Text.Encoding.GetEncoding("Shift-JIS"))
+            Ba_Pai_Sort = sr.ReadLine
+            HandSet = sr.ReadLine
             For i = 0 To 4
-                For j = 1 To x.ReadLine
+                For j = 1 To sr.ReadLine
                     Item_Have(Item_Count) = i
                     Item_Count = Item_Count + 1
                 Next j
             Next i
-            x.Close()
+            sr.Close()
         End If
         KyokuCount = 0 : BaCount = 0
         Score = 0

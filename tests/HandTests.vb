@@ -1,4 +1,4 @@
-''' <summary>The jobs of frmMain's hand: flips, discards, kan, 自摸, nouten and the force quit.</summary>
+''' <summary>frmMain's hand: flips, discards, kan, 自摸, nouten and the force quit.</summary>
 Public Class HandTests
     Private Function Count(ByVal m As frmMain) As Integer
         Return UI.Field(m, "Self_Count")
